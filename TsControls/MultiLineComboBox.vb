@@ -29,7 +29,7 @@ Public Class MultiLineComboBox
 
     Public Sub New()
         MyBase.New()
-        Me.SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+        Me.SetStyle(ControlStyles.ResizeRedraw, True)
         Me.BackColor = SystemColors.Window
         txt.Multiline = True
         txt.BorderStyle = BorderStyle.None
