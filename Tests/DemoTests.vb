@@ -34,6 +34,11 @@ Public Class DemoTests
             Assert.Equal("Input Country", box.Text)
             Assert.Equal("-1", f.Controls("Label2").Text)
 
+            Dim il As ImageList = GetType(IconComboBoxDemo.IconComboBox).GetField("il", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
+            box.SelectedIndex = 9
+            Assert.Equal("Indonesia", box.Text)
+            Assert.Equal("id.gif", il.Images.Keys(9))
+
             box.SelectedIndex = 13
             Assert.Equal("Japan", box.Text)
             Assert.Equal("13", f.Controls("Label2").Text)

@@ -18,7 +18,7 @@ Partial Public Class Form1
         'DataTable for Icon to draw and DisplayText in each Item
         Dim Country() As String = {"Bangladesh", "Brazil", "China", "Congo", _
                                     "Egypt", "Ethiopia", "France", "Germany", _
-                                    "India", "Iran", "Indonesia", "Iraq", _
+                                    "India", "Indonesia", "Iran", "Iraq", _
                                     "Italy", "Japan", "Korea", "Mexico", _
                                     "Myanmar", "Nigeria", "Pakistan", _
                                     "Philippines", "Russian Federation", _

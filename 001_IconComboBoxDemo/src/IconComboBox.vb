@@ -36,6 +36,7 @@ Public Class IconComboBox
             e.Graphics.DrawString(CType(Me.Items(e.Index), Data.DataRowView).Item(Me.DisplayMember).ToString, e.Font, b, 20, e.Bounds.Y + 2)
             il.Draw(e.Graphics, 2, e.Bounds.Y + 2, 16, 11, e.Index)
         End If
+        b.Dispose()
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
