@@ -35,7 +35,7 @@ Public Class MultiLineComboBox
         txt.BorderStyle = BorderStyle.None
         Me.Controls.Add(txt)
         lst.BindingContext = New BindingContext
-        lst.DrawMode = DrawMode.OwnerDrawVariable
+        Me.DrawMode = _drawMode
         lst.IntegralHeight = False
         lst.BackColor = SystemColors.Window
         host.Margin = Padding.Empty
