@@ -21,7 +21,7 @@ Public Class IconComboBox
 
     Private Sub IconComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Repaint so OnPaint draws the new selection's image in the closed box.
-        DirectCast(sender, IconComboBox).Invalidate()
+        Me.Invalidate()
     End Sub
     ''' <summary>
     ''' Items must be DataRowView or the cast fails. Image n goes beside item n, and text at x=20
